@@ -49,7 +49,7 @@ Public Interface IDocument
     <Runtime.InteropServices.DispId(10)>
     <System.Runtime.CompilerServices.MethodImpl(
     System.Runtime.CompilerServices.MethodImplOptions.PreserveSig)>
-    Sub SaveFile(<Runtime.InteropServices.MarshalAs(Runtime.InteropServices.UnmanagedType.Struct)> ByVal FilePath As Object, ByVal FileFormat As ImageFormatType, ByVal AutoStretch As Boolean, <Runtime.InteropServices.Optional()> <Runtime.InteropServices.MarshalAs(Runtime.InteropServices.UnmanagedType.Struct)> ByVal SizeFormat As Object, <Runtime.InteropServices.Optional()> <Runtime.InteropServices.MarshalAs(Runtime.InteropServices.UnmanagedType.Struct)> ByVal CompressionType As Object)
+    Sub SaveFile(<Runtime.InteropServices.MarshalAs(Runtime.InteropServices.UnmanagedType.Struct)> ByVal FilePath As Object, ByVal FileFormat As ImageFormatType, ByVal AutoStretch As Boolean, <Runtime.InteropServices.Optional()> <Runtime.InteropServices.MarshalAs(Runtime.InteropServices.UnmanagedType.Struct)> Optional ByVal SizeFormat As Object = Nothing, <Runtime.InteropServices.Optional()> <Runtime.InteropServices.MarshalAs(Runtime.InteropServices.UnmanagedType.Struct)> Optional ByVal CompressionType As Object = Nothing)
 
     <Runtime.InteropServices.DispId(69)>
     <System.Runtime.CompilerServices.MethodImpl(

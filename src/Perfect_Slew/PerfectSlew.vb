@@ -16,7 +16,9 @@ Public Class PerfectSlew
     Private Traza = Fichero.CreateTextFile(System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().Location) & "\Perfect_slew.log", True)
     Private Log As Boolean = False
 
-    Private Declare Sub Sleep Lib "kernel32" Alias "Sleep" (ByVal dwMilliseconds As Long)
+    Private Sub Sleep(ByVal dwMilliseconds As Long)
+        System.Threading.Thread.Sleep(dwMilliseconds)
+    End Sub
 
     Private Sub Form_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim confIni As IniFile
@@ -44,7 +46,7 @@ Public Class PerfectSlew
             ElseIf aux = CStr(8) Then
                 Busqueda.SelectedIndex = 6
             ElseIf aux = CStr(9) Then
-                Busqueda.SelectedIndex = 6
+                Busqueda.SelectedIndex = 7
             Else
                 Busqueda.SelectedIndex = 2
             End If
