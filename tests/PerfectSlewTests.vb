@@ -46,6 +46,15 @@ Public Class PerfectSlewTests
         Return {F.ra_hor.Value, F.ra_min.Value, F.ra_seg.Value, F.dec_grad.Value, F.dec_min.Value, F.dec_seg.Value}
     End Function
 
+    ' Lets the form's 1 s Timer tick at least once.
+    Private Shared Sub PumpPastATick()
+        Dim Watch As Stopwatch = Stopwatch.StartNew()
+        While Watch.ElapsedMilliseconds < 1500
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+    End Sub
+
     <Fact>
     Public Sub StartShowsSavedSettingsAndConnects()
         IO.File.WriteAllLines(Ini, {"[Camera]", "Camara=Autoguiado", "Tiempo=20", "BN=3", "Filtro=4",
@@ -130,21 +139,13 @@ Public Class PerfectSlewTests
         Dim F As PerfectSlew = Start()
         F.dec_seg.Value = 2
         Assert.False(F.Same_RADEC())
-        Dim Watch As Stopwatch = Stopwatch.StartNew()
-        While Watch.ElapsedMilliseconds < 1500
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        End While
+        PumpPastATick()
         Assert.Equal(Color.LightCoral, F.ra_hor.BackColor)
         Assert.Equal(Color.LightCoral, F.dec_seg.BackColor)
 
         F.dec_seg.Value = 0
         Assert.True(F.Same_RADEC())
-        Watch.Restart()
-        While Watch.ElapsedMilliseconds < 1500
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        End While
+        PumpPastATick()
         Assert.Equal(Color.White, F.ra_hor.BackColor)
         Assert.Equal(Color.White, F.dec_seg.BackColor)
     End Sub
