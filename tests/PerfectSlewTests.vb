@@ -219,5 +219,11 @@ Public Class PerfectSlewTests
         Target(F, 0, 0, 0, 0, 0, 0)
         Click(F.PageSlew, F.Obtener)
         Assert.Equal({3D, 4D, 5D, -12D, 30D, 45D}, Fields(F))
+
+        Target(F, 3, 4, 5, 0, -30, -45)
+        Click(F.PageSlew, F.Sync)
+        Target(F, 0, 0, 0, 0, 0, 0)
+        Click(F.PageSlew, F.Obtener)
+        Assert.Equal({3D, 4D, 5D, 0D, -30D, -45D}, Fields(F))
     End Sub
 End Class

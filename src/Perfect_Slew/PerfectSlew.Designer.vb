@@ -281,6 +281,7 @@ Partial Class PerfectSlew
         '
         Me.dec_seg.Location = New System.Drawing.Point(197, 54)
         Me.dec_seg.Maximum = New Decimal(New Integer() {59, 0, 0, 0})
+        Me.dec_seg.Minimum = New Decimal(New Integer() {59, 0, 0, -2147483648})
         Me.dec_seg.Name = "dec_seg"
         Me.dec_seg.Size = New System.Drawing.Size(42, 20)
         Me.dec_seg.TabIndex = 13
@@ -317,6 +318,7 @@ Partial Class PerfectSlew
         '
         Me.dec_min.Location = New System.Drawing.Point(129, 57)
         Me.dec_min.Maximum = New Decimal(New Integer() {59, 0, 0, 0})
+        Me.dec_min.Minimum = New Decimal(New Integer() {59, 0, 0, -2147483648})
         Me.dec_min.Name = "dec_min"
         Me.dec_min.Size = New System.Drawing.Size(33, 20)
         Me.dec_min.TabIndex = 11

@@ -125,6 +125,7 @@ Public Class PerfectSlew
         AppMaxIm = Nothing
         Camara = Nothing
         If Log Then Traza.WriteLine(Date.Now & ": Perfect_slew finalizado")
+        Traza.Close()
     End Sub
 
     Private Sub Almacena_Click(sender As Object, e As EventArgs) Handles Almacena.Click
@@ -193,8 +194,9 @@ Public Class PerfectSlew
         Dim ra_aux As Object
         Dim dec_aux As Object
 
-        ' The sign is carried by the degrees field alone. For example, -12° 30' 0" becomes -12 -
-        ' 0.5 = -12.5, and 5h 30m 15s becomes 5 + 0.5 + 0.0041667 = 5.504167.
+        ' The sign is carried by the degrees field, or by minutes and seconds when the degrees are
+        ' 0. For example, -12° 30' 0" becomes -12 - 0.5 = -12.5, 0° -30' 0" becomes -0.5, and
+        ' 5h 30m 15s becomes 5 + 0.5 + 0.0041667 = 5.504167.
         RA = ra_hor.Value + (ra_min.Value / 60) + (ra_seg.Value / 3600)
         If dec_grad.Value >= 0 Then
             DEC = dec_grad.Value + (dec_min.Value / 60) + (dec_seg.Value / 3600)
@@ -241,12 +243,13 @@ Public Class PerfectSlew
         dec_grad.Value = Fix(Telescopio.Declination)
         aux = (Telescopio.Declination - dec_grad.Value) * 60
         ' Fix truncates toward zero, so a negative DEC leaves a negative remainder. Its absolute
-        ' value is taken so that minutes and seconds are always shown positive and the sign stays
-        ' on the degrees field.
-        If Telescopio.Declination < 0 Then aux = Math.Abs(aux)
+        ' value is taken so that minutes and seconds are shown positive and the sign stays on the
+        ' degrees field. Between 0 and -1 degrees the degrees field is 0, so minutes and seconds
+        ' stay negative and carry the sign.
+        If dec_grad.Value < 0 Then aux = Math.Abs(aux)
         dec_min.Value = Fix(aux)
         aux = (aux - dec_min.Value) * 60
-        dec_seg.Value = Math.Min(Math.Round(CDec(aux), 0), 59D)
+        dec_seg.Value = Math.Max(Math.Min(Math.Round(CDec(aux), 0), 59D), -59D)
     End Sub
 
     Private Sub obtener_Click(sender As Object, e As EventArgs) Handles Obtener.Click
