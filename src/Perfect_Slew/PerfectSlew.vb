@@ -13,7 +13,7 @@ Public Class PerfectSlew
     ''' The True argument overwrites any earlier log file, so each run starts a fresh log, even when
     ''' tracing is off.
     ''' </summary>
-    Private Traza = Fichero.CreateTextFile(System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().Location) & "\Perfect_slew.log", True)
+    Private Traza = Fichero.CreateTextFile(Path & "\Perfect_slew.log", True)
     Private Log As Boolean = False
 
     Private Sub Sleep(ByVal dwMilliseconds As Long)
