@@ -33,19 +33,19 @@ Public Class PerfectSlew
             aux = confIni.ReadValue("Elbrus", "ZonaBusca")
             ' This mapping must stay in step with the Select Case in Almacena_Click, which writes
             ' the ZonaBusca and TipoVentana pairs that are decoded here.
-            If aux = CStr(1) Then
+            If aux = "1" Then
                 aux2 = confIni.ReadValue("Elbrus", "TipoVentana")
                 ' If TipoVentana is not 1, 2 or 3, Busqueda keeps its designer default.
-                If aux2 = CStr(1) Then Busqueda.SelectedIndex = 0 Else If aux2 = CStr(2) Then Busqueda.SelectedIndex = 1 Else If aux2 = CStr(3) Then Busqueda.SelectedIndex = 2
-            ElseIf aux = CStr(2) Then
+                If aux2 = "1" Then Busqueda.SelectedIndex = 0 Else If aux2 = "2" Then Busqueda.SelectedIndex = 1 Else If aux2 = "3" Then Busqueda.SelectedIndex = 2
+            ElseIf aux = "2" Then
                 Busqueda.SelectedIndex = 3
-            ElseIf aux = CStr(3) Then
+            ElseIf aux = "3" Then
                 Busqueda.SelectedIndex = 4
-            ElseIf aux = CStr(4) Then
+            ElseIf aux = "4" Then
                 Busqueda.SelectedIndex = 5
-            ElseIf aux = CStr(8) Then
+            ElseIf aux = "8" Then
                 Busqueda.SelectedIndex = 6
-            ElseIf aux = CStr(9) Then
+            ElseIf aux = "9" Then
                 Busqueda.SelectedIndex = 7
             Else
                 Busqueda.SelectedIndex = 2
